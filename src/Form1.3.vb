@@ -5,6 +5,9 @@ Partial Public Class Form1
 
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono raises Load again whenever the window is shown after Close/Hide has recreated its
+        ' handle; settings are loaded and monitoring started on the first Load only.
+        If programReady Then Exit Sub
         onLoading = True
 
         mainForm.iconFolder_file.Text = Application.StartupPath & "\icons\zipFolder4.ico"
@@ -69,8 +72,8 @@ Partial Public Class Form1
 
     Function alertWindowOK()
         Dim msgstr
-        ' Only the text after the last backslash is shown; a path without one is shown whole.
-        msgstr = "Archive successfully decompressed : " & Mid(filename.Text, InStrRev(filename.Text, "\") + 1)
+        ' Only the text after the last path separator is shown; a path without one is shown whole.
+        msgstr = "Archive successfully decompressed : " & Mid(filename.Text, InStrRev(filename.Text, Path.DirectorySeparatorChar) + 1)
         Dim tn As New NETXP.Components.TaskbarNotifier()
         tn.NormalTitleColor = SystemColors.HotTrack
         tn.NormalTitleFont = New Drawing.Font(tn.NormalTitleFont, FontStyle.Bold)
@@ -113,7 +116,7 @@ Partial Public Class Form1
                     errWord = "No External archive support configured for this file"
             End Select
             Dim msgstr
-            msgstr = errWord & " : " & Mid(filename.Text, InStrRev(filename.Text, "\") + 1)
+            msgstr = errWord & " : " & Mid(filename.Text, InStrRev(filename.Text, Path.DirectorySeparatorChar) + 1)
             Dim tn As New NETXP.Components.TaskbarNotifier()
             tn.NormalTitleColor = SystemColors.HotTrack
             tn.NormalTitleFont = New Drawing.Font(tn.NormalTitleFont, FontStyle.Bold)
@@ -134,7 +137,7 @@ Partial Public Class Form1
         Dim extensions
         Dim vl
         vl = e.FullPath
-        vl = Mid(vl, InStrRev(vl, "\") + 1)
+        vl = Mid(vl, InStrRev(vl, Path.DirectorySeparatorChar) + 1)
         ' A name without a dot has InStrRev return 0, so the whole name is taken as the extension.
         ext = LCase(Mid(vl, InStrRev(vl, ".") + 1))
         extensions = ""
@@ -205,7 +208,7 @@ Partial Public Class Form1
 
             Else
                 pi = New ListViewItem
-                pi = fileList.Items.Insert(0, Mid(fname, InStrRev(fname, "\") + 1))
+                pi = fileList.Items.Insert(0, Mid(fname, InStrRev(fname, Path.DirectorySeparatorChar) + 1))
                 pi.SubItems.Add(fname)
 
             End If
@@ -218,16 +221,16 @@ Partial Public Class Form1
         Dim ext
         If InStr(fname, ".") = 0 Then Exit Function
         Dim folder_
-        folder_ = Mid(fname, 1, InStrRev(fname, "\"))
+        folder_ = Mid(fname, 1, InStrRev(fname, Path.DirectorySeparatorChar))
         Dim folder As String
         Dim i As Integer
 
         For i = 0 To lstProfiles.Items.Count - 1
             folder = lstProfiles.Items(i).Text
-            ' Profile paths get a trailing backslash so they compare equal to folder_, which keeps
+            ' Profile paths get a trailing separator so they compare equal to folder_, which keeps
             ' its own: "C:\in\a.zip" gives "C:\in\".
-            If Mid(folder, Len(folder), 1) <> "\" Then
-                folder = folder & "\"
+            If Mid(folder, Len(folder), 1) <> Path.DirectorySeparatorChar Then
+                folder = folder & Path.DirectorySeparatorChar
             End If
             directory2 = lstProfiles.Items(i).SubItems(1).Text
             ' If no profile folder matches, for example a file found in a subfolder, the loop ends
@@ -238,13 +241,13 @@ Partial Public Class Form1
         If folder = "" Then Exit Function ' something went wrong, should never happen
 
         Dim dir
-        ' "C:\in\data.zip" gives "C:\in\data" and then "\data"; if the target already ends in "\",
-        ' the leading backslash is dropped so "D:\out\" & "data" joins cleanly.
+        ' "C:\in\data.zip" gives "C:\in\data" and then "\data"; if the target already ends in a
+        ' separator, the leading one is dropped so "D:\out\" & "data" joins cleanly.
         dir = Mid(fname, 1, InStrRev(fname, ".") - 1)
-        dir = Mid(dir, InStrRev(dir, "\"))
+        dir = Mid(dir, InStrRev(dir, Path.DirectorySeparatorChar))
 
 
-        If Mid(directory2, Len(directory2), 1) = "\" Then
+        If Mid(directory2, Len(directory2), 1) = Path.DirectorySeparatorChar Then
             dir = Mid(dir, 2)
         End If
         ' With loose extraction the contents go straight into the target folder, with no folder
@@ -296,6 +299,82 @@ Partial Public Class Form1
             End If
         End If
     End Function
+    ''' <summary>
+    ''' Returns 1 when ext is one of the formats in the File Formats list, else 0.
+    ''' </summary>
+    Function externalFormat(ByVal ext)
+        For i As Integer = 0 To ComboBox1.Items.Count - 1
+            If LCase(ComboBox1.Items.Item(i)) = LCase(ext) Then Return 1
+        Next
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' Hands the archive to the program set up for its format in commandlines\<ext>.cfg. Returns 1
+    ''' on the Ok Response, 0 on any other output, -4 when the program cannot be started and -22
+    ''' when the format has no settings or is not enabled.
+    ''' </summary>
+    Function fireExternal(ByVal fname, ByVal ext, ByVal targetFolder, ByVal password)
+        If Not File.Exists(Application.StartupPath & "\commandlines\" & ext & ".cfg") Then Return -22
+        ' The nine lines in Button4_Click's order: preset, program, command line, OK response,
+        ' error response, password response, password command line, enabled, delete on success.
+        Dim cfg() As String = File.ReadAllLines(Application.StartupPath & "\commandlines\" & ext & ".cfg")
+        If cfg.Length < 8 OrElse cfg(7) <> "True" Then Return -22
+        Dim output = runArchiver(cfg(1), cfg(2), fname, targetFolder, password)
+        If output Is Nothing Then Return -4
+        If cfg(3) <> "" And InStr(output, cfg(3)) > 0 Then Return 1
+        If cfg(4) <> "" And InStr(output, cfg(4)) > 0 Then Return 0
+        ' Each password that beginProcess read from passwords.cfg is tried in turn.
+        If cfg(5) <> "" And InStr(output, cfg(5)) > 0 And chkPasswordList.Checked Then
+            For i As Integer = 0 To UBound(passwords)
+                If passwords(i) = vbNullString Then Exit For
+                output = runArchiver(cfg(1), cfg(6), fname, targetFolder, passwords(i))
+                If InStr(output, cfg(3)) > 0 Then Return 1
+            Next
+        End If
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' Runs the archiver with %file%, %folder% and %password% filled in, with no input, and
+    ''' returns its output and error text once it has ended, or Nothing when it cannot be started.
+    ''' </summary>
+    Function runArchiver(ByVal program, ByVal commandline, ByVal fname, ByVal folder, ByVal password)
+        Dim archiver As New Process
+        archiver.StartInfo.FileName = program
+        archiver.StartInfo.Arguments = Replace(Replace(Replace(commandline, "%file%", fname), "%folder%", folder), "%password%", password)
+        archiver.StartInfo.UseShellExecute = False
+        archiver.StartInfo.CreateNoWindow = True
+        archiver.StartInfo.RedirectStandardInput = True
+        archiver.StartInfo.RedirectStandardOutput = True
+        archiver.StartInfo.RedirectStandardError = True
+        Try
+            archiver.Start()
+        Catch
+            Return Nothing
+        End Try
+        archiver.StandardInput.Close()
+        Dim errorText = archiver.StandardError.ReadToEndAsync()
+        Dim output As String = archiver.StandardOutput.ReadToEnd() & errorText.Result
+        archiver.WaitForExit()
+        Return output
+    End Function
+
+    ''' <summary>
+    ''' Queues each file directly in each profile's source folder whose extension is a listed
+    ''' format. A profile folder that cannot be read is skipped.
+    ''' </summary>
+    Function importFolder()
+        For i As Integer = 0 To lstProfiles.Items.Count - 1
+            Try
+                For Each found As String In Directory.GetFiles(lstProfiles.Items(i).Text)
+                    If externalFormat(Mid(Path.GetExtension(found), 2)) Then addFile(found)
+                Next
+            Catch
+            End Try
+        Next
+    End Function
+
     Function startWatch()
 
         ' Preferences are saved first, so the profile list being watched is the stored one.
@@ -331,6 +410,9 @@ Partial Public Class Form1
                 Or NotifyFilters.FileName
             watchers(i).NotifyFilter = watchers(i).NotifyFilter _
                 Or NotifyFilters.Attributes
+            ' Events are handled one at a time on the form's thread, so that addFile sees what an
+            ' earlier event queued (Mono raises each event on a pool thread of its own otherwise).
+            watchers(i).SynchronizingObject = Me
             AddHandler watchers(i).Changed, AddressOf logchange
             AddHandler watchers(i).Created, AddressOf logchange
             AddHandler watchers(i).Deleted, AddressOf logchange

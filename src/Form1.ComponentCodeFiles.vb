@@ -237,7 +237,7 @@ Partial Public Class Form1
                 ' An empty file is removed from the queue rather than handed to an extractor.
                 If length = 0 Then
                     addtoReport("File is empty, waiting")
-                    removeFromList(fileList.Items.Item(0).Text)
+                    removeFromList(fileList.Items.Item(0).SubItems(1).Text)
                 ElseIf inUse = 0 Then
                     processFile(fileList.Items.Item(0).SubItems(1).Text)
                 ElseIf inUse = 1 Then
@@ -245,7 +245,7 @@ Partial Public Class Form1
                     ' sent to the back so other queued files are tried first.
                     If reprocessFiles.Checked = False Then
                         addtoReport("File is in use, skipping")
-                        removeFromList(fileList.Items.Item(0).Text)
+                        removeFromList(fileList.Items.Item(0).SubItems(1).Text)
                     Else
                         addtoReport("File is in use, waiting")
                         moveToLastPlace(fileList.Items.Item(0).Text)
@@ -369,7 +369,7 @@ Partial Public Class Form1
         fileList.SelectedItems.Item(0).Remove()
     End Sub
 
-    Private Sub checkUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkUpdates.Click
 
         Try
             Process.Start(Application.StartupPath & "\WebUpdater.exe")
@@ -466,7 +466,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ComboBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.TextChanged
-        ComboBox1.Text = "External Format..."
+        ' Only while no format is chosen; a chosen format keeps its name for loading and saving.
+        If ComboBox1.SelectedIndex = -1 Then ComboBox1.Text = "External Format..."
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -484,6 +485,100 @@ Partial Public Class Form1
         commandLineCfg.WriteLine(chkDeleteSuccess.Checked)
         commandLineCfg.Close()
         commandLineCfg = Nothing
+    End Sub
+
+    Private Sub ForceProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ForceProcess.Click
+        ' Runs the timer's step once for each queued file.
+        For i As Integer = 1 To fileList.Items.Count
+            Timer1_Tick(sender, e)
+        Next
+    End Sub
+
+    Private Sub CollectFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CollectFolder.Click
+        importFolder()
+    End Sub
+
+    Private Sub browseSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles browseSource.Click, ProcessBrowse.Click
+        ' Cancel leaves the folder as it was.
+        If FolderDialog1.ShowDialog() = DialogResult.OK Then
+            If sender Is browseSource Then
+                sourceFolder.Text = FolderDialog1.SelectedPath
+            Else
+                processFolder.Text = FolderDialog1.SelectedPath
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Profiles can't be changed while monitoring runs (Start is disabled then): says so and
+    ''' returns True.
+    ''' </summary>
+    Function profilesLocked() As Boolean
+        If StartButton.Enabled = False Then
+            MsgBox("You must stop AutoExtract before you can make changes to the profiles", MsgBoxStyle.Exclamation, "AutoExtract")
+            Return True
+        End If
+        Return False
+    End Function
+
+    Private Sub PowerButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PowerButton5.Click
+        If profilesLocked() Then Exit Sub
+        If sourceFolder.Text = "" Or processFolder.Text = "" Then
+            MsgBox("Choose a source folder and a process folder first", MsgBoxStyle.Exclamation, "AutoExtract")
+            Exit Sub
+        End If
+        Dim li As ListViewItem
+        li = lstProfiles.Items.Add(sourceFolder.Text)
+        li.SubItems.Add(processFolder.Text)
+        savePrefs()
+    End Sub
+
+    Private Sub PowerButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PowerButton4.Click
+        If lstProfiles.SelectedItems.Count = 0 Then Exit Sub
+        If profilesLocked() Then Exit Sub
+        lstProfiles.SelectedItems.Item(0).Remove()
+        savePrefs()
+    End Sub
+
+    Private Sub addFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addFormat.Click
+        ' An empty answer, or a format already listed, adds nothing.
+        Dim ext As String = LCase(Trim(InputBox("Enter the file extension of the new format, for example zip", "AutoExtract")))
+        If ext = "" Or externalFormat(ext) <> 0 Then Exit Sub
+        ComboBox1.Items.Add(ext)
+        savePrefs()
+    End Sub
+
+    Private Sub deleteFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles deleteFormat.Click
+        If ComboBox1.SelectedIndex = -1 Then Exit Sub
+        ComboBox1.Items.RemoveAt(ComboBox1.SelectedIndex)
+        GroupBox1.Text = "Select File Format"
+        GroupBox1.Enabled = False
+        savePrefs()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim programDialog As New OpenFileDialog
+        programDialog.Title = "Locate the archiver program"
+        If programDialog.ShowDialog() = DialogResult.OK Then
+            progLocation.Text = programDialog.FileName
+        End If
+    End Sub
+
+    Private Sub preset_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles preset.SelectedIndexChanged
+        ' The first two presets are 7-Zip consoles: the one that comes with the program, and an
+        ' installed 7-Zip. The others leave the fields to the user.
+        If preset.SelectedIndex = 0 Then
+            progLocation.Text = Application.StartupPath & "\7z.exe"
+        ElseIf preset.SelectedIndex = 1 Then
+            progLocation.Text = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\7-Zip\7z.exe"
+        Else
+            Exit Sub
+        End If
+        cmdLine.Text = "x -y ""%file%"" -o""%folder%"""
+        okResponse.Text = "Everything is Ok"
+        errorResponse.Text = "ERROR"
+        passwordResponse.Text = "Enter password"
+        passwordCmdLine.Text = "x -y -p""%password%"" ""%file%"" -o""%folder%"""
     End Sub
 
 End Class

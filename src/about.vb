@@ -14,7 +14,7 @@ Public Class about
     End Sub
 
     Private Sub label10_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles label10.LinkClicked
-        Diagnostics.Process.Start(productOrderURL)
+        openLink(productOrderURL)
     End Sub
 
     ''' <summary>
@@ -31,12 +31,24 @@ Public Class about
 
     End Sub
 
+    ''' <summary>
+    ''' Opens a web address with the desktop's opener. Mono finds xdg-open for an address but then
+    ''' reports its own failed first try, so there the opener is started by name.
+    ''' </summary>
+    Private Sub openLink(ByVal url As String)
+        Try
+            Diagnostics.Process.Start(url)
+        Catch
+            Diagnostics.Process.Start("xdg-open", url)
+        End Try
+    End Sub
+
     Private Sub label6_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles label6.LinkClicked
-        Diagnostics.Process.Start(productURL)
+        openLink(productURL)
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Fixed address, unlike the product links.
-        Diagnostics.Process.Start("http://www.7-zip.org")
+        openLink("http://www.7-zip.org")
     End Sub
 End Class
