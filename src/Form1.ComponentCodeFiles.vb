@@ -542,7 +542,7 @@ Partial Public Class Form1
 
     Private Sub addFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addFormat.Click
         ' An empty answer, or a format already listed, adds nothing.
-        Dim ext As String = LCase(Trim(InputBox("Enter the file extension of the new format, for example zip", "AutoExtract")))
+        Dim ext As String = LCase(Trim(InputBox("File extension of the new format:", "AutoExtract")))
         If ext = "" Or externalFormat(ext) <> 0 Then Exit Sub
         ComboBox1.Items.Add(ext)
         savePrefs()

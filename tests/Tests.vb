@@ -1,7 +1,7 @@
 ' Starts AutoExtract through its own Sub Main (_static.main) and, once the program is up, runs
 ' each test on the UI thread against the Form1 that _static created. Prints "N passed, N failed"
-' and exits with the number of failures. With the argument "quit" it only starts the program and
-' quits it from the tray menu, for the test of the next start.
+' and ends with the number of failures as its exit code. With the argument "quit" it only starts
+' the program and quits it from the tray menu, for the test of the next start.
 Imports System.Reflection
 
 Module Tests
@@ -61,7 +61,9 @@ Module Tests
             End Try
         Next
         Console.WriteLine(passed & " passed, " & failed & " failed")
-        Environment.Exit(failed)
+        ' Closing the window ends _static.main, which takes the tray icon away.
+        Environment.ExitCode = failed
+        ae.Close()
     End Sub
 
 #Region "helpers"
