@@ -348,8 +348,10 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub closeHide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles closeHide.Click
         savePrefs()
-        Me.Hide()
+        ' The taskbar entry goes first: under Mono that change rebuilds the window and shows it
+        ' again, so hiding it afterwards keeps it hidden.
         Me.ShowInTaskbar = False
+        Me.Hide()
     End Sub
 
     Private Sub stopbutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles stopbutton.Click

@@ -232,7 +232,7 @@ Module Tests
         Next
         ae.TabControl2.SelectedIndex = 0
         Click(ae.closeHide)
-        Check(Not ae.Visible, "Close/Hide left the window up")
+        Check(Not WaitFor(Function() ae.Visible, 1500), "Close/Hide left the window up")
     End Sub
 
     Sub StartsAndStopsMonitoring()
