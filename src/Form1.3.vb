@@ -315,10 +315,11 @@ Partial Public Class Form1
     ''' when the format has no settings or is not enabled.
     ''' </summary>
     Function fireExternal(ByVal fname, ByVal ext, ByVal targetFolder, ByVal password)
-        If Not File.Exists(Application.StartupPath & "\commandlines\" & ext & ".cfg") Then Return -22
+        Dim settings As String = Application.StartupPath & "\commandlines\" & ext & ".cfg"
+        If Not File.Exists(settings) Then Return -22
         ' The nine lines in Button4_Click's order: preset, program, command line, OK response,
         ' error response, password response, password command line, enabled, delete on success.
-        Dim cfg() As String = File.ReadAllLines(Application.StartupPath & "\commandlines\" & ext & ".cfg")
+        Dim cfg() As String = File.ReadAllLines(settings)
         If cfg.Length < 8 OrElse cfg(7) <> "True" Then Return -22
         Dim output = runArchiver(cfg(1), cfg(2), fname, targetFolder, password)
         If output Is Nothing Then Return -4
