@@ -512,12 +512,12 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Profiles can't be changed while monitoring runs (Start is disabled then): says so and
-    ''' returns True.
+    ''' Profiles can't be changed while monitoring runs (Start is disabled then): says so in
+    ''' Label15's words and returns True.
     ''' </summary>
     Function profilesLocked() As Boolean
         If StartButton.Enabled = False Then
-            MsgBox("You must stop AutoExtract before you can make changes to the profiles", MsgBoxStyle.Exclamation, "AutoExtract")
+            MsgBox(Label15.Text, MsgBoxStyle.Exclamation, "AutoExtract")
             Return True
         End If
         Return False
