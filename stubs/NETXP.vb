@@ -21,6 +21,11 @@ Namespace Global.NETXP.Components
         Private WithEvents trayIcon As New NotifyIcon
         Public Event DoubleClick As EventHandler
 
+        Public Sub New()
+            ' Under Mono, an icon left to its finalizer at End waits there for X events that never come: take it away on End's thread.
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Remove()
+        End Sub
+
         Public Property Icon() As Icon
             Get
                 Return trayIcon.Icon
