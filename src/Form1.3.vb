@@ -146,9 +146,9 @@ Partial Public Class Form1
             extensions = extensions & ComboBox1.Items.Item(i) & " "
 
         Next
-        ' The test is a substring search in the space-joined list: items zip and rar give "zip rar
-        ' ".
-        If InStr(extensions, LCase(ext)) Then
+        ' The test looks for the whole extension in the space-joined list: items zip and rar give
+        ' "zip rar ", where " zip " is found and " ip " is not.
+        If InStr(" " & extensions, " " & ext & " ") Then
             If e.ChangeType = WatcherChangeTypes.Changed Then
                 If extractModify.Checked = True Then
                     addFile(e.FullPath)
@@ -233,9 +233,10 @@ Partial Public Class Form1
                 folder = folder & Path.DirectorySeparatorChar
             End If
             directory2 = lstProfiles.Items(i).SubItems(1).Text
-            ' If no profile folder matches, for example a file found in a subfolder, the loop ends
-            ' holding the last profile, and that profile's target is used.
-            If folder = folder_ Then Exit For
+            ' With subfolders watched, a file in a subfolder belongs to the profile whose folder holds
+            ' it. If no profile folder matches, the loop ends holding the last profile, and that
+            ' profile's target is used.
+            If folder = folder_ Or (subMonitor.Checked And InStr(folder_, folder) = 1) Then Exit For
 
         Next
         If folder = "" Then Exit Function ' something went wrong, should never happen
@@ -393,8 +394,9 @@ Partial Public Class Form1
                 watchers(i).Filter = "*.*"
             Catch
                 NotifyIconEx.ShowBalloon("AutoExtract 3", "One of the profiles you are monitoring is no longer available, please check settings", NETXP.Components.NotifyInfoFlags.NIIF_ERROR, 1500)
-                ' Leaving here keeps the watchers already started running and leaves the start and
-                ' stop controls as they were.
+                ' The watchers already started are stopped, so none is left running that a later
+                ' start could no longer reach; Start stays enabled.
+                stopWatch()
                 Exit Function
             End Try
 

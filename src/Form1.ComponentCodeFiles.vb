@@ -60,7 +60,7 @@ Partial Public Class Form1
         Dim cont As String
         'Profile Manager
         Try
-            Dim OldFile As New FileStream("profiles.cfg", FileMode.Open)
+            Dim OldFile As New FileStream(Application.StartupPath & "\profiles.cfg", FileMode.Open)
             Dim sr As New StreamReader(OldFile)
             cont = sr.ReadLine()
             ' Reading stops at the first empty or missing line, so an empty profile name ends the
@@ -83,7 +83,7 @@ Partial Public Class Form1
             ' Cleared first, like the profile list. One format name per line, and the first empty
             ' line ends the list.
             ComboBox1.Items.Clear()
-            Dim OldFile3 As New FileStream("formats.cfg", FileMode.Open)
+            Dim OldFile3 As New FileStream(Application.StartupPath & "\formats.cfg", FileMode.Open)
             Dim sr3 As New StreamReader(OldFile3)
 
             cont = sr3.ReadLine()
@@ -100,7 +100,7 @@ Partial Public Class Form1
         End Try
         Try
 
-            Dim OldFile2 As New FileStream("autoExtract.cfg", FileMode.Open)
+            Dim OldFile2 As New FileStream(Application.StartupPath & "\autoExtract.cfg", FileMode.Open)
             Dim sr2 As New StreamReader(OldFile2)
             Dim parts As Array
             ' Rows are filled from index 1. Column 1 holds the key and column 2 the value.
@@ -208,7 +208,7 @@ Partial Public Class Form1
         usePassword = 0
         Dim n
         Try
-            Dim OldFile2 As New FileStream("passwords.cfg", FileMode.Open)
+            Dim OldFile2 As New FileStream(Application.StartupPath & "\passwords.cfg", FileMode.Open)
             Dim sr2 As New StreamReader(OldFile2)
             passwords(0) = sr2.ReadLine()
             ' Stops at the first empty line or once index 100 is filled, so at most 101 passwords
@@ -229,6 +229,7 @@ Partial Public Class Form1
         ' until the tick ends.
         If Me.fileList.Items.Count >= 1 Then
             n = New Icon(Application.StartupPath & "\autoextract-processing.ico")
+            NotifyIconEx.Icon.Dispose()
             NotifyIconEx.Icon = n
             If File.Exists(fileList.Items.Item(0).SubItems(1).Text) Then
                 Dim inUse As Object = FileInUse(fileList.Items.Item(0).SubItems(1).Text)
@@ -248,21 +249,24 @@ Partial Public Class Form1
                         removeFromList(fileList.Items.Item(0).SubItems(1).Text)
                     Else
                         addtoReport("File is in use, waiting")
-                        moveToLastPlace(fileList.Items.Item(0).Text)
+                        moveToLastPlace(fileList.Items.Item(0).SubItems(1).Text)
                     End If
                 End If
             Else
+                ' The file was deleted or moved after it was queued.
+                removeFromList(fileList.Items.Item(0).SubItems(1).Text)
             End If
         Else
 
         End If
         ' Always restores the idle icon, whether or not anything was queued.
         n = New Icon(Application.StartupPath & "\autoextract.ico")
+        NotifyIconEx.Icon.Dispose()
         NotifyIconEx.Icon = n
     End Function
     ''' <summary>
-    ''' Matches entries by their path column (subitem 1) and re-adds each match through addFile,
-    ''' which puts it at the end of the list.
+    ''' Matches entries by their path column (subitem 1) and adds each match again at the end of
+    ''' the list, the last place that beginProcess comes to.
     ''' </summary>
     Function moveToLastPlace(ByVal itemName)
         Try
@@ -271,7 +275,7 @@ Partial Public Class Form1
                     Dim text As Object = fileList.Items.Item(x).Text
                     Dim path As Object = fileList.Items.Item(x).SubItems(1).Text
                     fileList.Items.RemoveAt(x)
-                    addFile(path)
+                    fileList.Items.Add(text).SubItems.Add(path)
                 End If
             Next
         Catch
@@ -285,7 +289,7 @@ Partial Public Class Form1
     Function removeFromList(ByVal itemName)
 
         Try
-            For x As Integer = 0 To Me.fileList.Items.Count - 1
+            For x As Integer = Me.fileList.Items.Count - 1 To 0 Step -1
                 If fileList.Items.Item(x).SubItems(1).Text = itemName Then
                     fileList.Items.RemoveAt(x)
                 End If
@@ -368,6 +372,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btnRemoveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveItem.Click
+        If fileList.SelectedItems.Count = 0 Then Exit Sub
         fileList.SelectedItems.Item(0).Remove()
     End Sub
 

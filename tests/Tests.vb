@@ -41,7 +41,7 @@ Module Tests
             AddressOf StartsInTrayInEvaluation, AddressOf ShowsAndHidesWindow, AddressOf StartsAndStopsMonitoring,
             AddressOf SettingsRoundTripThroughFiles, AddressOf NextStartKeepsSettingsUnderEvaluationLimitsAndQuitEnds,
             AddressOf AboutShowsProductAndOpensLinks, AddressOf WatcherQueuesListedArchivesOnly,
-            AddressOf TimerExtractsQueueIntoTarget, AddressOf EmptyFileIsDropped, AddressOf ProcessListNowRunsWholeQueue,
+            AddressOf TimerExtractsQueueIntoTarget, AddressOf UnusableHeadMakesWay, AddressOf ProcessListNowRunsWholeQueue,
             AddressOf FailuresAreReportedAndDropped, AddressOf PasswordListOpensProtectedArchive,
             AddressOf RemoveItemDropsSelectedEntry, AddressOf ExternalFormatChecksTheList,
             AddressOf ArchiveGoesToTargetOfItsProfile, AddressOf LooseExtractionSkipsArchiveFolder,
@@ -272,7 +272,9 @@ Module Tests
 
     Sub NextStartKeepsSettingsUnderEvaluationLimitsAndQuitEnds()
         File.WriteAllLines("autoExtract.cfg", {"deleteAfter=True", "startMonOnRun=False", "notifyFail=False", "looseExtract=True", "importOnStart=False", "welcomeTip=False"})
-        Dim child = Process.Start("mono", """" & Assembly.GetExecutingAssembly().Location & """ quit")
+        ' Started from another folder, as from a shortcut: the settings are still those beside the program.
+        Directory.CreateDirectory(work)
+        Dim child = Process.Start(New ProcessStartInfo("mono", """" & Assembly.GetExecutingAssembly().Location & """ quit") With {.WorkingDirectory = work, .UseShellExecute = False})
         Check(child.WaitForExit(30000), "Quit did not end the program")
         Dim saved = File.ReadAllLines("autoExtract.cfg")
         Check(saved.Length = 14, "Quit did not save the settings")
@@ -334,13 +336,30 @@ Module Tests
         Check(shown.Contains("Archive successfully decompressed : c.zip"), "pop-ups: " & String.Join("|", shown))
     End Sub
 
-    Sub EmptyFileIsDropped()
+    ''' <summary>An empty, deleted or locked file at the head of the queue does not hold up the rest.</summary>
+    Sub UnusableHeadMakesWay()
         Fresh(inDir, outDir)
         ae.stopWatch()
         File.WriteAllText(Path.Combine(inDir, "empty.zip"), "")
         ae.addFile(Path.Combine(inDir, "empty.zip"))
         ae.beginProcess()
         Check(ae.fileList.Items.Count = 0 And Log().StartsWith("File is empty, waiting"), "empty file kept: " & Queue())
+        ae.addFile(Path.Combine(inDir, "gone.zip"))
+        ae.beginProcess()
+        Check(ae.fileList.Items.Count = 0, "deleted file kept: " & Queue())
+        Dim a = Drop(MakeZip("a.zip"), inDir)
+        Dim locked = Drop(MakeZip("b.zip"), inDir)
+        Using File.Open(locked, FileMode.Open, FileAccess.Read, FileShare.None)
+            ae.addFile(a)
+            ae.addFile(locked)
+            ae.beginProcess()
+            ae.beginProcess()
+            Check(Extracted(Path.Combine(outDir, "a")) And Queue() = "b.zip>" & locked, "with reprocessing, the locked file held up the queue: " & Queue())
+            ae.reprocessFiles.Checked = False
+            ae.beginProcess()
+            ae.reprocessFiles.Checked = True
+            Check(ae.fileList.Items.Count = 0 And Log().StartsWith("File is in use, skipping"), "without reprocessing, the locked file was kept: " & Queue())
+        End Using
     End Sub
 
     Sub ProcessListNowRunsWholeQueue()
@@ -405,6 +424,8 @@ Module Tests
         ae.stopWatch()
         ae.addFile(Path.Combine(inDir, "a.zip"))
         ae.addFile(Path.Combine(inDir, "b.zip"))
+        ae.btnRemoveItem.PerformClick()
+        Check(ae.fileList.Items.Count = 2, "removed with none selected: " & Queue())
         ae.fileList.Items(1).Selected = True
         ae.btnRemoveItem.PerformClick()
         Check(Queue() = "b.zip>" & Path.Combine(inDir, "b.zip"), "queue: " & Queue())
@@ -421,6 +442,10 @@ Module Tests
         ae.stopWatch()
         ae.processFile(Drop(MakeZip("a.zip"), in2))
         Check(Extracted(Path.Combine(out2, "a")) And Not Directory.Exists(Path.Combine(outDir, "a")), "extracted into the wrong profile's target")
+        ae.subMonitor.Checked = True
+        ae.processFile(Drop(MakeZip("s.zip"), Directory.CreateDirectory(Path.Combine(inDir, "sub")).FullName))
+        ae.subMonitor.Checked = False
+        Check(Extracted(Path.Combine(outDir, "s")) And Not Directory.Exists(Path.Combine(out2, "s")), "a subfolder's archive went to another profile's target")
     End Sub
 
     Sub LooseExtractionSkipsArchiveFolder()
