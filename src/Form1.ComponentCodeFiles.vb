@@ -178,10 +178,10 @@ Partial Public Class Form1
 
     Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
 
-        Dim q As New about
-        q.licencedTo.Text = _static.LicencedTo
-        q.company.Text = _static.company
-        q.Show()
+        Dim aboutBox As New about
+        aboutBox.licencedTo.Text = _static.LicencedTo
+        aboutBox.company.Text = _static.company
+        aboutBox.Show()
 
     End Sub
 
@@ -206,7 +206,7 @@ Partial Public Class Form1
         ' The password list is read again on every tick, so edits to passwords.cfg take effect on
         ' the next tick.
         usePassword = 0
-        Dim n
+        Dim stateIcon
         Try
             Dim OldFile2 As New FileStream(Application.StartupPath & "\passwords.cfg", FileMode.Open)
             Dim sr2 As New StreamReader(OldFile2)
@@ -228,9 +228,9 @@ Partial Public Class Form1
         ' Only the head of the queue is handled per tick. The tray icon shows the processing icon
         ' until the tick ends.
         If Me.fileList.Items.Count >= 1 Then
-            n = New Icon(Application.StartupPath & "\autoextract-processing.ico")
+            stateIcon = New Icon(Application.StartupPath & "\autoextract-processing.ico")
             NotifyIconEx.Icon.Dispose()
-            NotifyIconEx.Icon = n
+            NotifyIconEx.Icon = stateIcon
             If File.Exists(fileList.Items.Item(0).SubItems(1).Text) Then
                 Dim inUse As Object = FileInUse(fileList.Items.Item(0).SubItems(1).Text)
                 Dim filer As New System.IO.FileInfo(fileList.Items.Item(0).SubItems(1).Text)
@@ -260,9 +260,9 @@ Partial Public Class Form1
 
         End If
         ' Always restores the idle icon, whether or not anything was queued.
-        n = New Icon(Application.StartupPath & "\autoextract.ico")
+        stateIcon = New Icon(Application.StartupPath & "\autoextract.ico")
         NotifyIconEx.Icon.Dispose()
-        NotifyIconEx.Icon = n
+        NotifyIconEx.Icon = stateIcon
     End Function
     ''' <summary>
     ''' Matches entries by their path column (subitem 1) and adds each match again at the end of
@@ -367,8 +367,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PowerButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PowerButton1.Click
-        Dim q As New about
-        q.Show()
+        Dim aboutBox As New about
+        aboutBox.Show()
     End Sub
 
     Private Sub btnRemoveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveItem.Click

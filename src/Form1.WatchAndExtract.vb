@@ -135,11 +135,11 @@ Partial Public Class Form1
     Private Sub logchange(ByVal source As Object, ByVal e As FileSystemEventArgs)
         Dim ext
         Dim extensions
-        Dim vl
-        vl = e.FullPath
-        vl = Mid(vl, InStrRev(vl, Path.DirectorySeparatorChar) + 1)
+        Dim shortName
+        shortName = e.FullPath
+        shortName = Mid(shortName, InStrRev(shortName, Path.DirectorySeparatorChar) + 1)
         ' A name without a dot has InStrRev return 0, so the whole name is taken as the extension.
-        ext = LCase(Mid(vl, InStrRev(vl, ".") + 1))
+        ext = LCase(Mid(shortName, InStrRev(shortName, ".") + 1))
         extensions = ""
         Dim i As Integer
         For i = 0 To ComboBox1.Items.Count - 1
@@ -153,16 +153,16 @@ Partial Public Class Form1
                 If extractModify.Checked = True Then
                     addFile(e.FullPath)
                 End If
-                txt_folderactivity.Text = vl & " modified : " & Now() & vbCrLf & txt_folderactivity.Text
+                txt_folderactivity.Text = shortName & " modified : " & Now() & vbCrLf & txt_folderactivity.Text
             End If
             If e.ChangeType = WatcherChangeTypes.Created Then
                 If extractCreate.Checked = True Then
                     addFile(e.FullPath)
                 End If
-                txt_folderactivity.Text = vl & " created : " & Now() & vbCrLf & txt_folderactivity.Text
+                txt_folderactivity.Text = shortName & " created : " & Now() & vbCrLf & txt_folderactivity.Text
             End If
             If e.ChangeType = WatcherChangeTypes.Deleted Then
-                txt_folderactivity.Text = vl & " deleted : " & Now() & vbCrLf & txt_folderactivity.Text
+                txt_folderactivity.Text = shortName & " deleted : " & Now() & vbCrLf & txt_folderactivity.Text
             End If
 
             ' New lines are added at the top; the caret is moved to the end of the text.
@@ -207,7 +207,6 @@ Partial Public Class Form1
             If Directory.Exists(fname) Then
 
             Else
-                pi = New ListViewItem
                 pi = fileList.Items.Insert(0, Mid(fname, InStrRev(fname, Path.DirectorySeparatorChar) + 1))
                 pi.SubItems.Add(fname)
 
@@ -217,55 +216,55 @@ Partial Public Class Form1
     End Function
     Function processFile(ByVal fname)
         If fname = "" Then Exit Function
-        Dim directory2 As String
+        Dim targetFolder As String
         Dim ext
         If InStr(fname, ".") = 0 Then Exit Function
-        Dim folder_
-        folder_ = Mid(fname, 1, InStrRev(fname, Path.DirectorySeparatorChar))
-        Dim folder As String
+        Dim fileFolder
+        fileFolder = Mid(fname, 1, InStrRev(fname, Path.DirectorySeparatorChar))
+        Dim profileFolder As String
         Dim i As Integer
 
         For i = 0 To lstProfiles.Items.Count - 1
-            folder = lstProfiles.Items(i).Text
-            ' Profile paths get a trailing separator so they compare equal to folder_, which keeps
-            ' its own: "C:\in\a.zip" gives "C:\in\".
-            If Mid(folder, Len(folder), 1) <> Path.DirectorySeparatorChar Then
-                folder = folder & Path.DirectorySeparatorChar
+            profileFolder = lstProfiles.Items(i).Text
+            ' Profile paths get a trailing separator so they compare equal to fileFolder, which
+            ' keeps its own: "C:\in\a.zip" gives "C:\in\".
+            If Mid(profileFolder, Len(profileFolder), 1) <> Path.DirectorySeparatorChar Then
+                profileFolder = profileFolder & Path.DirectorySeparatorChar
             End If
-            directory2 = lstProfiles.Items(i).SubItems(1).Text
+            targetFolder = lstProfiles.Items(i).SubItems(1).Text
             ' With subfolders watched, a file in a subfolder belongs to the profile whose folder holds
             ' it. If no profile folder matches, the loop ends holding the last profile, and that
             ' profile's target is used.
-            If folder = folder_ Or (subMonitor.Checked And InStr(folder_, folder) = 1) Then Exit For
+            If profileFolder = fileFolder Or (subMonitor.Checked And InStr(fileFolder, profileFolder) = 1) Then Exit For
 
         Next
-        If folder = "" Then Exit Function ' something went wrong, should never happen
+        If profileFolder = "" Then Exit Function ' something went wrong, should never happen
 
-        Dim dir
+        Dim archiveFolder
         ' "C:\in\data.zip" gives "C:\in\data" and then "\data"; if the target already ends in a
         ' separator, the leading one is dropped so "D:\out\" & "data" joins cleanly.
-        dir = Mid(fname, 1, InStrRev(fname, ".") - 1)
-        dir = Mid(dir, InStrRev(dir, Path.DirectorySeparatorChar))
+        archiveFolder = Mid(fname, 1, InStrRev(fname, ".") - 1)
+        archiveFolder = Mid(archiveFolder, InStrRev(archiveFolder, Path.DirectorySeparatorChar))
 
 
-        If Mid(directory2, Len(directory2), 1) = Path.DirectorySeparatorChar Then
-            dir = Mid(dir, 2)
+        If Mid(targetFolder, Len(targetFolder), 1) = Path.DirectorySeparatorChar Then
+            archiveFolder = Mid(archiveFolder, 2)
         End If
         ' With loose extraction the contents go straight into the target folder, with no folder
         ' named after the archive.
-        If LooseExtract.Checked Then dir = ""
+        If LooseExtract.Checked Then archiveFolder = ""
         filename.Text = fname
         ext = LCase(Mid(fname, InStrRev(fname, ".") + 1))
         Dim successCode
         ' Result codes from fireExternal: 1 is success, 0 is reported as -15, -4 as -16, and any
         ' other value as -22.
         If Not externalFormat(ext) = 0 Then
-            successCode = fireExternal(fname, LCase(Mid(fname, InStrRev(fname, ".") + 1)), directory2 & dir, "")
-            ' The target folder is directory2 & dir both here and in Finished, which joins its
-            ' last two arguments again to find the folder to give an icon.
+            successCode = fireExternal(fname, LCase(Mid(fname, InStrRev(fname, ".") + 1)), targetFolder & archiveFolder, "")
+            ' The folder extracted into is targetFolder & archiveFolder both here and in Finished,
+            ' which joins its last two arguments again to find the folder to give an icon.
             If successCode = 1 Then
                 'extraction successfull
-                Finished(fname, directory2, dir, "")
+                Finished(fname, targetFolder, archiveFolder, "")
                 If successNotify.Checked Then
                     alertWindowOK()
                 End If
@@ -462,40 +461,36 @@ Partial Public Class Form1
 
     End Function
 
-    Private Sub Finished(ByVal fname, ByVal extractionFolder, ByVal directory2, Optional ByVal failed = "")
+    Private Sub Finished(ByVal fname, ByVal targetFolder, ByVal archiveFolder, Optional ByVal failed = "")
         If fname = "" Then Exit Sub 'just to be safe!
-        Dim extractionCommand As String
-        Dim extractionPassword
-        Dim extractionOptions
-        Dim extractionNoFolders
+        Dim formatPreset As String
+        Dim archiverCommandLine
+        Dim okText
+        Dim errorText
         Dim ext = Mid(fname, InStrRev(fname, ".") + 1)
 
         ' The settings file is named after the archive extension as written in the file name. Its
         ' nine lines are read in fixed order, and a missing file raises an error here.
-        Dim FSpk As New FileStream(Application.StartupPath & "\commandlines\" & ext & ".cfg", FileMode.Open)
-        Dim fileReader1 As New StreamReader(FSpk)
-        extractionOptions = 1
-        extractionCommand = fileReader1.ReadLine
-        Dim extractionPrevFolder = fileReader1.ReadLine
-        extractionPassword = fileReader1.ReadLine
-        extractionOptions = fileReader1.ReadLine
-        extractionNoFolders = fileReader1.ReadLine
-        Dim noArcs = fileReader1.ReadLine
-        Dim Pass = fileReader1.ReadLine
-        Dim extractType = fileReader1.ReadLine
-        Dim noFolders = fileReader1.ReadLine
+        Dim settingsStream As New FileStream(Application.StartupPath & "\commandlines\" & ext & ".cfg", FileMode.Open)
+        Dim fileReader1 As New StreamReader(settingsStream)
+        formatPreset = fileReader1.ReadLine
+        Dim archiverProgram = fileReader1.ReadLine
+        archiverCommandLine = fileReader1.ReadLine
+        okText = fileReader1.ReadLine
+        errorText = fileReader1.ReadLine
+        Dim passwordText = fileReader1.ReadLine
+        Dim passwordCommandLine = fileReader1.ReadLine
+        Dim formatEnabled = fileReader1.ReadLine
+        Dim deleteOnSuccess = fileReader1.ReadLine
         fileReader1.Close()
         fileReader1 = Nothing
-        FSpk = Nothing
+        settingsStream = Nothing
 
         ' The archive is deleted only when the option is on, the ninth line of the settings file
         ' reads as True, and the call does not mark a failure.
-        If deleteAfter.Checked = True And noFolders = True And failed = "" Then
+        If deleteAfter.Checked = True And deleteOnSuccess = True And failed = "" Then
             Try
-                Dim vl
-                vl = fileList.Items.Item(0).SubItems(1).Text
-                vl = fname
-                Kill(vl)
+                Kill(fname)
             Catch ex As Exception
                 addtoReport("Cannot delete file, Windows refused to release control")
             End Try
@@ -504,31 +499,31 @@ Partial Public Class Form1
         removeFromList(fname)
 
         If Me.iconFolder.Checked Then
-            Dim dfolder1 As String
-            dfolder1 = extractionFolder & directory2
+            Dim extractedFolder As String
+            extractedFolder = targetFolder & archiveFolder
             Try
-                FileCopy(Me.iconFolder_file.Text, dfolder1 & "\folder.ico")
+                FileCopy(Me.iconFolder_file.Text, extractedFolder & "\folder.ico")
                 Dim oFolder As FileInfo
 
                 ' desktop.ini and folder.ico are written before they are hidden, because
                 ' overwriting a hidden file with a create call is refused.
-                Dim FSpk2 As New StreamWriter(dfolder1 & "\desktop.ini", False)
-                FSpk2.WriteLine("[.ShellClassInfo]")
-                FSpk2.WriteLine("IconFile=folder.ico")
-                FSpk2.WriteLine("IconIndex=0")
-                FSpk2.Close()
-                FSpk2 = Nothing
+                Dim desktopIni As New StreamWriter(extractedFolder & "\desktop.ini", False)
+                desktopIni.WriteLine("[.ShellClassInfo]")
+                desktopIni.WriteLine("IconFile=folder.ico")
+                desktopIni.WriteLine("IconIndex=0")
+                desktopIni.Close()
+                desktopIni = Nothing
 
-                oFolder = New FileInfo(dfolder1)
+                oFolder = New FileInfo(extractedFolder)
                 ' Explorer reads desktop.ini for a custom folder icon only when the folder carries
                 ' the System or ReadOnly attribute. FileInfo on the folder path changes the
                 ' folder's own attributes.
                 oFolder.Attributes = oFolder.Attributes Or FileAttributes.System
-                Dim oFolder2 As New FileInfo(dfolder1 & "\desktop.ini")
+                Dim oFolder2 As New FileInfo(extractedFolder & "\desktop.ini")
                 oFolder2.Attributes = oFolder2.Attributes Or FileAttributes.Hidden
                 oFolder = Nothing
                 oFolder2 = Nothing
-                Dim oFolder3 As New FileInfo(dfolder1 & "\folder.ico")
+                Dim oFolder3 As New FileInfo(extractedFolder & "\folder.ico")
                 oFolder3.Attributes = oFolder3.Attributes Or FileAttributes.Hidden
                 oFolder = Nothing
                 oFolder3 = Nothing
