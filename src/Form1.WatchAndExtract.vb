@@ -259,7 +259,7 @@ Partial Public Class Form1
         ' Result codes from fireExternal: 1 is success, 0 is reported as -15, -4 as -16, and any
         ' other value as -22.
         If Not externalFormat(ext) = 0 Then
-            successCode = fireExternal(fname, LCase(Mid(fname, InStrRev(fname, ".") + 1)), targetFolder & archiveFolder, "")
+            successCode = fireExternal(fname, ext, targetFolder & archiveFolder, "")
             ' The folder extracted into is targetFolder & archiveFolder both here and in Finished,
             ' which joins its last two arguments again to find the folder to give an icon.
             If successCode = 1 Then
